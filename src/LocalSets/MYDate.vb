@@ -238,7 +238,7 @@ Public Class MYDate
 
         Dim sYear As Integer = Year(DS)
         Dim sMonth As Integer = Month(DS)
-        Dim sDay As Integer = Day(DS)
+        Dim sDay As Integer = DateAndTime.Day(DS)
         Dim sYear01 As Integer
         Dim MDate As Date = CDate(Format(sYear, "0000") & "/" & Format(sMonth, "00") & "/" & Format(sDay, "00"))
         Dim ShamsiYearFirst As Date = CDate(Trim(Str(sYear)) & "/01/01")
