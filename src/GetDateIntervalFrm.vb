@@ -83,12 +83,13 @@ Friend Class GetDateIntervalFrm
     End Sub
 
     ''' <summary>
-    ''' Today's date replaces anything assigned through the properties before the form was shown.
+    ''' Today's date fills only a box that was left empty; dates assigned through the properties
+    ''' before the form was shown stay.
     ''' </summary>
     Private Sub GetDateIntervalFrm_Load(sender As Object, e As EventArgs) Handles Me.Load
-        FirstDateBox.ShamsiDate = LocalSets.MYDate.MiladiToShamsi(Date.Now)
-        SeccondDateBox.ShamsiDate = LocalSets.MYDate.MiladiToShamsi(Date.Now)
-        DateBox.ShamsiDate = LocalSets.MYDate.MiladiToShamsi(Date.Now)
+        If FirstDateBox.Text = "" Then FirstDateBox.ShamsiDate = LocalSets.MYDate.MiladiToShamsi(Date.Now)
+        If SeccondDateBox.Text = "" Then SeccondDateBox.ShamsiDate = LocalSets.MYDate.MiladiToShamsi(Date.Now)
+        If DateBox.Text = "" Then DateBox.ShamsiDate = LocalSets.MYDate.MiladiToShamsi(Date.Now)
 
     End Sub
 End Class
