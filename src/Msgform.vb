@@ -143,7 +143,8 @@ Friend Class Msgform
         Select Case Int(Buttons And &H380) 'DefultButton
             Case 0
                 NewMsgBox.B1Btn.TabIndex = 0
-                NewMsgBox.AcceptButton = NewMsgBox.B1Btn
+                ' OkOnly hides B1, so its one button, chosen above, stays the default.
+                If NewMsgBox.B1Btn.Enabled Then NewMsgBox.AcceptButton = NewMsgBox.B1Btn
             Case &H100
                 ' Two-button styles hide B2, so the second visible button is B3.
                 If NewMsgBox.B2Btn.Enabled Then
