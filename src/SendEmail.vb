@@ -19,7 +19,7 @@ Public Class SendEmail
                 .Subject = Subject
             End With
 
-            Dim sender As New System.Net.Mail.SmtpClient("smtp.gmail.com", 587)
+            Dim sender As New System.Net.Mail.SmtpClient(My.Settings.SmtpServer, 587)
             ' Timeout is in milliseconds, so 30000 waits 30 seconds.
             sender.Timeout = 30000
             ' Port 587 expects the connection to be upgraded to TLS, so EnableSsl must stay on.

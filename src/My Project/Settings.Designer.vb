@@ -38,6 +38,17 @@ Namespace My
                 Return CType(Me("ErrFilePath"), String)
             End Get
         End Property
+
+        ''' <summary>
+        ''' The mail server that SendEmail sends through, on port 587.
+        ''' </summary>
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),
+         Global.System.Configuration.DefaultSettingValueAttribute("smtp.gmail.com")>
+        Public ReadOnly Property SmtpServer() As String
+            Get
+                Return CType(Me("SmtpServer"), String)
+            End Get
+        End Property
     End Class
 
     <Global.Microsoft.VisualBasic.HideModuleNameAttribute()>
