@@ -35,7 +35,6 @@ Namespace DevExpress.XtraLayout
 
         Private _Visibility As LayoutVisibility
         Public Property Name As String
-        Public Property Text As String
         Public Property Location As Point
         Public Property Size As Size
         Public Property MinSize As Size
