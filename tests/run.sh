@@ -14,9 +14,11 @@ fi
 dotnet build "$root/tests" -v q -nologo
 dotnet build "$root/stubs/SmtpServer" -v q -nologo
 dotnet build "$root/examples/Example" -v q -nologo
-pkill -f SmtpServer.exe || true
+pidfile=$root/stubs/SmtpServer/bin/cert/server.pid
+stop_smtp() { [ -f "$pidfile" ] && kill "$(cat "$pidfile")" 2>/dev/null; rm -f "$pidfile"; }
+stop_smtp || true
+trap 'stop_smtp || true' EXIT
 "$root/stubs/SmtpServer/start.sh"
-trap 'pkill -f SmtpServer.exe || true' EXIT
 packages=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
 xvfb-run -a -s "-screen 0 1024x768x24" mono "$packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe" \
   "$root/tests/bin/Debug/net48/PelvaVel.Tests.dll" -parallel none
