@@ -63,10 +63,10 @@ Public Class FormTests
         Dim Site = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString()) & "/"
         Dim Page = Site & "document/Index/page7"
         Directory.CreateDirectory(Path.GetDirectoryName(Page))
-        File.WriteAllText(Page, "#!/bin/sh" & vbLf & "echo opened > """ & Site & "opened""" & vbLf)
-        Process.Start("chmod", "+x " & Page).WaitForExit()
-        File.WriteAllText(IOTools.AppCurrentDir() & "WebSiteUrl.inf", Site)
         Try
+            File.WriteAllText(Page, "#!/bin/sh" & vbLf & "echo opened > """ & Site & "opened""" & vbLf)
+            Process.Start("chmod", "+x " & Page).WaitForExit()
+            File.WriteAllText(IOTools.AppCurrentDir() & "WebSiteUrl.inf", Site)
             Ui.Run(Sub()
                        Dim F As New Form With {.Tag = "page7"}
                        Dim Customiser As New FormCustomiser With {.MainForm = F}
@@ -81,6 +81,7 @@ Public Class FormTests
             Assert.True(File.Exists(Site & "opened"))
         Finally
             File.Delete(IOTools.AppCurrentDir() & "WebSiteUrl.inf")
+            Directory.Delete(Site, True)
         End Try
     End Sub
 

@@ -52,6 +52,7 @@ Public Class MailTests
         Directory.CreateDirectory(Folder)
         ' Nothing listens on this loopback address.
         Settings("SmtpServer") = "127.0.0.2"
+        Dim Earlier = Directory.GetFiles(Application.StartupPath)
         Try
             Settings("ErrFilePath") = Folder & "/"
             Assert.Equal({R.SendMailErr, R.MsgSaveErrToFile}, SendReport("no", False))
@@ -61,14 +62,16 @@ Public Class MailTests
             Assert.Equal({R.SendMailErr, R.MsgSaveErrToFile, String.Format(R.ErrFileSaved, Folder & "/" & Path.GetFileName(Saved))}, Shown)
             Assert.Equal("saved body", File.ReadAllText(Saved))
             Settings("ErrFilePath") = Folder & "/missing/"
-            Dim Earlier = Directory.GetFiles(Application.StartupPath)
             Shown = SendReport("fallback body", True)
             Dim AppFolderFile = Directory.GetFiles(Application.StartupPath).Except(Earlier).Single()
             Assert.Equal(String.Format(R.ErrFileSaved, Application.StartupPath & "\" & Path.GetFileName(AppFolderFile)), Shown.Last())
             Assert.Equal("fallback body", File.ReadAllText(AppFolderFile))
-            File.Delete(AppFolderFile)
         Finally
             Settings.Reset()
+            For Each Written In Directory.GetFiles(Application.StartupPath).Except(Earlier)
+                File.Delete(Written)
+            Next
+            Directory.Delete(Folder, True)
         End Try
     End Sub
 End Class

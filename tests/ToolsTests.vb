@@ -42,12 +42,16 @@ Public Class ToolsTests
     Sub ZipFileRoundTripsAndFailsOnAMissingSource()
         Dim Dir = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString())
         Directory.CreateDirectory(Dir)
-        Dim Data = Enumerable.Range(0, 50000).Select(Function(I) CByte(I Mod 251)).ToArray()
-        File.WriteAllBytes(Path.Combine(Dir, "a"), Data)
-        IOTools.ZipFile(Path.Combine(Dir, "a"), Path.Combine(Dir, "a.gz"), CompressionMode.Compress)
-        IOTools.ZipFile(Path.Combine(Dir, "a.gz"), Path.Combine(Dir, "b"), CompressionMode.Decompress)
-        Assert.Equal(Data, File.ReadAllBytes(Path.Combine(Dir, "b")))
-        Assert.Throws(Of FileNotFoundException)(Sub() IOTools.ZipFile(Path.Combine(Dir, "none"), Path.Combine(Dir, "c"), CompressionMode.Compress))
+        Try
+            Dim Data = Enumerable.Range(0, 50000).Select(Function(I) CByte(I Mod 251)).ToArray()
+            File.WriteAllBytes(Path.Combine(Dir, "a"), Data)
+            IOTools.ZipFile(Path.Combine(Dir, "a"), Path.Combine(Dir, "a.gz"), CompressionMode.Compress)
+            IOTools.ZipFile(Path.Combine(Dir, "a.gz"), Path.Combine(Dir, "b"), CompressionMode.Decompress)
+            Assert.Equal(Data, File.ReadAllBytes(Path.Combine(Dir, "b")))
+            Assert.Throws(Of FileNotFoundException)(Sub() IOTools.ZipFile(Path.Combine(Dir, "none"), Path.Combine(Dir, "c"), CompressionMode.Compress))
+        Finally
+            Directory.Delete(Dir, True)
+        End Try
     End Sub
 
     <Fact>
