@@ -11,15 +11,10 @@ Imports DevExpress.XtraEditors.Repository
 
 Namespace DevExpress.Utils
     Public Enum DefaultBoolean
-        [Default]
         [True]
-        [False]
     End Enum
 
     Public Enum HorzAlignment
-        [Default]
-        Near
-        Center
         Far
     End Enum
 
@@ -66,7 +61,6 @@ End Namespace
 
 Namespace DevExpress.XtraEditors.Controls
     Public Enum ButtonPredefines
-        Glyph
         Combo
     End Enum
 
@@ -80,16 +74,11 @@ Namespace DevExpress.XtraEditors.Controls
     End Enum
 
     Public Enum PictureSizeMode
-        Clip
-        Stretch
         Zoom
     End Enum
 
     Public Class EditorButton
-        Public Property Kind As ButtonPredefines
-
         Public Sub New(Kind As ButtonPredefines)
-            Me.Kind = Kind
         End Sub
     End Class
 End Namespace
@@ -116,7 +105,6 @@ Namespace DevExpress.XtraEditors.Repository
 
         Friend Owner As TextBox
         Public ReadOnly Property Mask As New MaskProperties
-        Public ReadOnly Property AppearanceFocused As New AppearanceObject
         Public Property AllowFocused As Boolean = True
         Public Property AllowMouseWheel As Boolean = True
 

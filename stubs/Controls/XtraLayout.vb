@@ -1,7 +1,8 @@
 ' Stand-in for the DevExpress.XtraLayout layout control that the library's message box uses. No
 ' package registry here serves DevExpress; this is built on System.Windows.Forms with only the
 ' members that the library calls. It places each item's control at the item's Location and Size,
-' and an item whose Visibility is Never hides its control and gives its room to the items beside it.
+' and an item whose Visibility is Never hides its control and gives its room to the items below it
+' and beside it.
 Imports DevExpress.Utils
 Imports DevExpress.XtraLayout.Utils
 
@@ -14,7 +15,6 @@ End Namespace
 
 Namespace DevExpress.XtraLayout
     Public Enum SizeConstraintsType
-        [Default]
         Custom
     End Enum
 
