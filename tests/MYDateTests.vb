@@ -50,7 +50,7 @@ Public Class MYDateTests
     <Fact>
     Sub IsitShamsiDateChecksTheParts()
         Assert.True(MYDate.IsitShamsiDate("1400/06/31"))
-        Assert.True(MYDate.IsitShamsiDate("1400/12/30"))
+        Assert.True(MYDate.IsitShamsiDate("1399/12/30"))
         Assert.False(MYDate.IsitShamsiDate("1400/07/31"))
         Assert.False(MYDate.IsitShamsiDate("1400/00/10"))
         Assert.False(MYDate.IsitShamsiDate("0050/01/10"))

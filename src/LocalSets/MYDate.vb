@@ -74,7 +74,6 @@ Public Class MYDate
     ''' <summary>
     ''' Fields are read by position, so the input must be padded to "yyyy/MM/dd". Invalid input
     ''' returns Nothing, which is Date.MinValue, so callers must test for it.
-    ''' PersianCalendar.ToDateTime throws for a day the month lacks.
     ''' </summary>
     Public Shared Function ShamsiToMiladi(ByVal DateStr As String) As Date
         If IsitShamsiDate(DateStr) = False Then
@@ -272,7 +271,7 @@ Public Class MYDate
 
     ''' <summary>
     ''' Val reads leading digits and ignores trailing junk, so this check is looser than the CInt
-    ''' parsing in ShamsiToMiladi. Day 30 of month 12 passes in every year. With RaiseError,
+    ''' parsing in ShamsiToMiladi. Day 30 of month 12 passes only in a leap year. With RaiseError,
     ''' NotCorrectDateFormat is thrown instead of returning False.
     ''' </summary>
     Public Shared Function IsitShamsiDate(ByVal DS As String, Optional ByVal RaiseError As Boolean = False) As Boolean
@@ -286,6 +285,7 @@ Public Class MYDate
             If sYear <= 60 Then Throw New Exception
             If sMonth <= 0 Or sMonth > 12 Then Throw New Exception
             If sMonth > 6 And sDay > 30 Then Throw New Exception
+            If sMonth = 12 AndAlso sDay = 30 AndAlso Not (New PersianCalendar).IsLeapYear(sYear) Then Throw New Exception
             Return True
         Catch ex As Exception
             If RaiseError = True Then Throw New NotCorrectDateFormat Else Return False
