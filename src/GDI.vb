@@ -152,12 +152,13 @@ Public Class FormCustomiser
     ''' <summary>
     ''' Opens help in the default browser. The base address comes from WebSiteUrl.inf in the
     ''' application folder, or the built-in one if reading fails. The sender's Tag is appended as
-    ''' the page, so the file text must end with a slash.
+    ''' the page, so the file text, less its surrounding blanks and line breaks, must end with a
+    ''' slash.
     ''' </summary>
     Private Sub _MainForm_HelpRequested(sender As Object, hlpevent As System.Windows.Forms.HelpEventArgs) Handles _MainForm.HelpRequested
         Dim WebSiteAddress As String = ""
         Try
-            WebSiteAddress = IO.File.ReadAllText(myTools.IOTools.AppCurrentDir + "WebSiteUrl.inf")
+            WebSiteAddress = IO.File.ReadAllText(myTools.IOTools.AppCurrentDir + "WebSiteUrl.inf").Trim()
         Catch ex As Exception
             WebSiteAddress = "https://www.help-site.example/"
         Finally
