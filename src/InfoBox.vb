@@ -17,6 +17,7 @@ Friend Class InfoBox
         IFB.Text = Title
         IFB.ListBox.DataSource = CollectionStr
         IFB.ShowDialog()
+        IFB.Dispose()
 
     End Sub
 

@@ -200,7 +200,8 @@ Friend Class Msgform
         NewMsgBox._InfoForSendingEmail = InfoForSendingEmail
         ' DialogResult values match MsgBoxResult (OK=1 through No=7), so the result converts
         ' directly.
-        Return NewMsgBox.ShowDialog()
+        CustomShow = NewMsgBox.ShowDialog()
+        NewMsgBox.Dispose()
     End Function
 #End Region
 
