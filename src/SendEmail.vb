@@ -68,7 +68,7 @@ Public Class SendEmail
                 F1.Close()
                 MyMsg.MyMsgBox(String.Format(My.Resources.ErrFileSaved, FilePath), MsgBoxStyle.Information, "", Nothing, "")
             Catch ex1 As Exception
-                MyMsg.MyErrorMsgBox(ex, "", False, "")
+                MyMsg.MyErrorMsgBox(ex1, "", False, "")
             End Try
         End Try
     End Sub
