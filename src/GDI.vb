@@ -182,7 +182,7 @@ Public Class FormCustomiser
     ''' <summary>
     ''' Runs on Shown and clears the wait cursor set in the constructor.
     ''' </summary>
-    Private Sub _MainForm_HandleDestroyed(sender As Object, e As EventArgs) Handles _MainForm.Shown
+    Private Sub _MainForm_Shown(sender As Object, e As EventArgs) Handles _MainForm.Shown
         MouseCursor.MouseUnWait()
     End Sub
 
