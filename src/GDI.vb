@@ -8,7 +8,6 @@ Public Class GDI
     ''' </summary>
     Public Shared Function FindForm(OpenFormsCollection As FormCollection, FormVar As Object, Optional AllForms As Boolean = False)
 
-        Dim ft As Type = FormVar.GetType
         Dim forms As New Collection
         For Each ff As Form In OpenFormsCollection
             If ff.GetType Is FormVar.GetType Then
@@ -163,9 +162,7 @@ Public Class FormCustomiser
             WebSiteAddress = "https://www.help-site.example/"
         Finally
             ' This runs in Finally, so help opens whether or not the file was read.
-            Dim u = $"{WebSiteAddress}document/Index/{sender.Tag}"
-            Dim Li As New LinkLabel() With {.LinkVisited = True}
-            Process.Start(u)
+            Process.Start($"{WebSiteAddress}document/Index/{sender.Tag}")
         End Try
 
     End Sub

@@ -96,7 +96,6 @@ Public Class MYDate
         Dim sYear As Integer = Calendar.GetYear(GDate)
         Dim smonth As Integer = Calendar.GetMonth(GDate)
         Dim sday As Integer = Calendar.GetDayOfMonth(GDate)
-        Dim s As String = Calendar.ToString
         Return String.Format("{0}/{1}/{2}", sYear, IIf(smonth > 9, smonth, "0" & smonth.ToString), IIf(sday > 9, sday,
                 "0" & sday.ToString))
     End Function

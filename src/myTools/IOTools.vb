@@ -86,7 +86,6 @@ Public Class IOTools
                     TargetFile.Flush()
                     TargetFile.Close()
                 Case CompressionMode.Decompress
-                    Dim totalLength As Integer
                     SourceFile = New FileStream(filename, FileMode.Open, FileAccess.Read, FileShare.[None])
                     ' The upper bound is 10000, so the buffer holds 10001 bytes.
                     Dim Buff_temp As Byte() = New Byte(10000) {}
@@ -100,7 +99,6 @@ Public Class IOTools
                             Exit While
                         End If
                         TargetFile.Write(Buff_temp, 0, read)
-                        totalLength += read
                     End While
 
                     TargetFile.Flush()

@@ -23,8 +23,7 @@ Public Class VisualTools
                     NextC = Result
                 End If
 
-                Dim txt = Result.Name
-                If txt <> "" AndAlso Result.Name IsNot Nothing AndAlso Parent.Controls.Find(Result.Name, True) IsNot Nothing Then
+                If Result.Name <> "" AndAlso Result.Name IsNot Nothing AndAlso Parent.Controls.Find(Result.Name, True) IsNot Nothing Then
                     Try
                         If Result.TabStop And Result.Enabled And Result.Visible Then
                             Exit Do
