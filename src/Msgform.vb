@@ -22,14 +22,14 @@ Friend Class Msgform
             If CommentLayout.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Never Then
                 ' This reads CommentLayout's visibility, so CustomShow must set it before
                 ' ShowDialog. For example, a 127-pixel details item leaves a height of 241.
-                Me.Size = New Size(Me.Size.Width, 368 - CommentLayout.Height)
+                Me.Size = New Size(Me.Size.Width, WithoutPictureSize.Height - CommentLayout.Height)
             End If
 
         Else
             Me.Size = WithPictureSize
             ImageLayout.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Always
             If CommentLayout.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Never Then
-                Me.Size = New Size(Me.Size.Width, 368 - CommentLayout.Height)
+                Me.Size = New Size(Me.Size.Width, WithPictureSize.Height - CommentLayout.Height)
             End If
         End If
         B1Btn.Image = B1Img
@@ -138,14 +138,13 @@ Friend Class Msgform
 
         'Set AcceptButton :
         NewMsgBox.AcceptButton = IIf(NewMsgBox.B1Btn.Enabled, NewMsgBox.B1Btn, NewMsgBox.B2Btn)
-        ' Values 0, &H100 and &H200 are MsgBoxStyle.DefaultButton1 to 3. Any other value keeps the
-        ' AcceptButton chosen just above.
+        ' A default-button value with no Case here keeps the AcceptButton chosen just above.
         Select Case Int(Buttons And &H380) 'DefultButton
-            Case 0
+            Case MsgBoxStyle.DefaultButton1
                 NewMsgBox.B1Btn.TabIndex = 0
                 ' OkOnly hides B1, so its one button, chosen above, stays the default.
                 If NewMsgBox.B1Btn.Enabled Then NewMsgBox.AcceptButton = NewMsgBox.B1Btn
-            Case &H100
+            Case MsgBoxStyle.DefaultButton2
                 ' Two-button styles hide B2, so the second visible button is B3.
                 If NewMsgBox.B2Btn.Enabled Then
                     NewMsgBox.B2Btn.TabIndex = 0
@@ -155,7 +154,7 @@ Friend Class Msgform
                     NewMsgBox.AcceptButton = NewMsgBox.B3Btn
                 End If
 
-            Case &H200
+            Case MsgBoxStyle.DefaultButton3
                 NewMsgBox.B3Btn.TabIndex = 0
                 NewMsgBox.AcceptButton = NewMsgBox.B3Btn
         End Select
