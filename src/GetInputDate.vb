@@ -28,7 +28,7 @@ Public Class GetInputDate
         GetTowDates.FirstDate = df.FirstDate
         GetTowDates.SeccondDate = df.SeccondDate
         GetTowDates.Filled = True
-        GetTowDates.IsOk = IIf(df.DialogResult = DialogResult.OK, True, False)
+        GetTowDates.IsOk = df.DialogResult = DialogResult.OK
         ' The form's values are copied before Dispose, because they cannot be read afterwards.
         df.Dispose()
     End Function
